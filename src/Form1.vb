@@ -388,7 +388,8 @@ Public Class Form1
 
         ' Int truncates, so digits past the third decimal are dropped, not rounded.
         int_val = Int(vVal)
-        DecVal = (vVal * 1000)
+        ' Multiplied in Decimal, so a value such as 2.01 is not cut to 2.009 by Double's rounding.
+        DecVal = (CDec(vVal) * 1000)
         DecVal_dec = Int(DecVal)
         If int_val > 0 Then
             Dec_Val_1 = DecVal_dec - (1000 * int_val)
