@@ -298,7 +298,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdmin.Click
+    Private Sub btnAdmin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdmin.Click
         ' A wrong password changes nothing. The right one toggles the three raw-data groups on
         ' each click.
         If txtPassword.Text = "<ADMIN_PASSWORD>" Then
