@@ -480,7 +480,7 @@ Public Class Form1
     ''' The four KeyPress handlers share this filter, so a change must be made in each one. A dot is
     ''' turned into a comma because the spinners take a comma as decimal separator.
     ''' </summary>
-    Private Sub numV1T_KeyClick(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles numV1T.KeyPress
+    Private Sub numV1T_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles numV1T.KeyPress
         Dim key As Char = e.KeyChar
         Dim keyvalue As Integer = Asc(e.KeyChar)
 
@@ -500,7 +500,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub numV2T_KeyClick(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles numV2T.KeyPress
+    Private Sub numV2T_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles numV2T.KeyPress
         Dim key As Char = e.KeyChar
         Dim keyvalue As Integer = Asc(e.KeyChar)
 
@@ -521,7 +521,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub numV3T_KeyClick(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles numV3T.KeyPress
+    Private Sub numV3T_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles numV3T.KeyPress
         Dim key As Char = e.KeyChar
         Dim keyvalue As Integer = Asc(e.KeyChar)
 
@@ -540,7 +540,7 @@ Public Class Form1
             e.KeyChar = ""
         End If
     End Sub
-    Private Sub numOVT_KeyClick(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles numOVT.KeyPress
+    Private Sub numOVT_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles numOVT.KeyPress
         Dim key As Char = e.KeyChar
         Dim keyvalue As Integer = Asc(e.KeyChar)
 
