@@ -113,28 +113,28 @@ Public Class Form1
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim i As Integer
-        Dim c() As String
-        Dim a As String
+        Dim ArrRes() As String
+        Dim strWrite As String
         Dim ValOK As Boolean
         ' The reply buffer is pre-sized to DimReadArray entries.
-        ReDim c(0 To DimReadArray - 1)
+        ReDim ArrRes(0 To DimReadArray - 1)
 
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
-        a = TextBox1.Text
+        strWrite = TextBox1.Text
 
-        i = Len(a)
+        i = Len(strWrite)
 
         ' A valid raw command is exactly 15 characters, from "|" to "*", the same length
         ' ValToCommand produces.
-        If Len(a) = 15 And Mid(a, 1, 1) = "|" And Mid(a, 15, 1) = "*" Then
-            ListBox3.Items.Add(a)
+        If Len(strWrite) = 15 And Mid(strWrite, 1, 1) = "|" And Mid(strWrite, 15, 1) = "*" Then
+            ListBox3.Items.Add(strWrite)
             ListBox3.SelectedIndex = ListBox3.Items.Count - 1
-            SerialeWriteRead(selPort, a, c, ValOK)
+            SerialeWriteRead(selPort, strWrite, ArrRes, ValOK)
 
             ListBox1.Items.Clear()
-            For i = 0 To UBound(c)
-                ListBox1.Items.Add(c(i))
+            For i = 0 To UBound(ArrRes)
+                ListBox1.Items.Add(ArrRes(i))
             Next i
         Else
             MsgBox("String is not compliant with protocol")
