@@ -8,8 +8,6 @@ Public Class Form1
 
 
     Private Sub btnRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRead.Click
-        Dim StringToReceive As String
-        Dim i As Integer
         Dim ValOK As Boolean
         Dim ArrReadcomplete() As String
         Dim ArrRes() As String
@@ -64,7 +62,6 @@ Public Class Form1
     ''' arrResult always has at least element 0, even when nothing was kept.
     ''' </summary>
     Private Sub BufferToResult(ByVal arrBuffer() As String, ByRef arrResult() As String)
-        Dim i As Short
         Dim j As Short
         Dim intVal As Short
         Dim strApp As String
@@ -123,8 +120,6 @@ Public Class Form1
 
         strWrite = TextBox1.Text
 
-        i = Len(strWrite)
-
         ' A valid raw command is exactly 15 characters, from "|" to "*", the same length
         ' ValToCommand produces.
         If Len(strWrite) = 15 And Mid(strWrite, 1, 1) = "|" And Mid(strWrite, 15, 1) = "*" Then
@@ -181,7 +176,7 @@ Public Class Form1
             CountR = -1
             MyReader = My.Computer.FileSystem.OpenTextFileReader(filetoUpload)
             Do While MyReader.EndOfStream = False
-                strApp = MyReader.ReadLine().ToString
+                strApp = MyReader.ReadLine()
                 ' Only 18-character lines with "|" at 1, "~" at 5 and "*" at 18 are kept. Other
                 ' lines are skipped without notice.
                 If Len(strApp) = 18 Then
@@ -377,7 +372,6 @@ Public Class Form1
     ''' </summary>
     Private Sub ValToCommand(ByVal vVal As Double, ByVal Type As String, ByRef OutCommand As String)
         Dim DecVal As Double
-        Dim DecVal_int As Integer
         Dim DecVal_dec As Integer
         Dim int_val As Integer
         Dim Dec_Val_1 As Integer
@@ -481,7 +475,6 @@ Public Class Form1
     ''' turned into a comma because the spinners take a comma as decimal separator.
     ''' </summary>
     Private Sub numV1T_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles numV1T.KeyPress
-        Dim key As Char = e.KeyChar
         Dim keyvalue As Integer = Asc(e.KeyChar)
 
         ' If key is digit [0-9] OR Comma OR Backspace Then
@@ -501,7 +494,6 @@ Public Class Form1
     End Sub
 
     Private Sub numV2T_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles numV2T.KeyPress
-        Dim key As Char = e.KeyChar
         Dim keyvalue As Integer = Asc(e.KeyChar)
 
         ' If key is digit [0-9] OR Comma OR Backspace Then
@@ -522,7 +514,6 @@ Public Class Form1
     End Sub
 
     Private Sub numV3T_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles numV3T.KeyPress
-        Dim key As Char = e.KeyChar
         Dim keyvalue As Integer = Asc(e.KeyChar)
 
         ' If key is digit [0-9] OR Comma OR Backspace Then
@@ -541,7 +532,6 @@ Public Class Form1
         End If
     End Sub
     Private Sub numOVT_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles numOVT.KeyPress
-        Dim key As Char = e.KeyChar
         Dim keyvalue As Integer = Asc(e.KeyChar)
 
         ' If key is digit [0-9] OR Comma OR Backspace Then
